@@ -11,7 +11,7 @@ Public Class clsFunc
         For intCount As Integer = 1 To strInput.Length / 2
             sum += System.Convert.ToInt32(strInput.Substring((intCount - 1) * 2, 2), 16)
         Next
-        Dim strCheckSum As String = Convert.ToString(Not (sum) + 1, 2)
+        Dim strCheckSum As String = Convert.ToString(((Not sum) + 1) Or &H100, 2)
         Dim strCheckSumNew As String = Convert.ToString(Hex(Convert.ToByte(strCheckSum.Substring(strCheckSum.Length - 8), 2))).PadLeft(2, "0")
         Return strCheckSumNew
 
