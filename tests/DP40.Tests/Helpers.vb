@@ -36,6 +36,16 @@ Friend Module Gui
         Loop
     End Sub
 
+    ''' <summary>Runs a test with the module stand-in started and the form connected to it.</summary>
+    Sub RunConnected(ByVal body As Action(Of DP40.mainForm))
+        Using device As New ModuleStandIn()
+            Run(Sub(form)
+                    Connect(form)
+                    body(form)
+                End Sub)
+        End Using
+    End Sub
+
     ''' <summary>Answers the confirmation and the success message, as a user connecting does.</summary>
     Sub Connect(ByVal form As DP40.mainForm)
         Dim dialogs As New Answers("OK", "OK")

@@ -9,45 +9,39 @@ Public Class aboutFormTests
 
     <Fact>
     Public Sub AboutShowsTheModuleVersionAndSerial()
-        Using device As New ModuleStandIn()
-            Gui.Run(Sub(form)
-                        Connect(form)
-                        Dim version As String = "", serial As String = "", factory As Boolean = True
-                        Dim dialogs As New Answers(OnAbout(Sub(about)
-                                                               version = about.txtVersion.Text
-                                                               serial = about.txtSerial.Text
-                                                               factory = about.btnSerial.Visible
-                                                               about.btnClose.PerformClick()
-                                                           End Sub))
-                        form.btnAbout.PerformClick()
-                        dialogs.Done()
-                        Assert.Equal("2.03.00", version)
-                        Assert.Equal("0001", serial)
-                        Assert.False(factory)
-                    End Sub)
-        End Using
+        Gui.RunConnected(Sub(form)
+                             Dim version As String = "", serial As String = "", factory As Boolean = True
+                             Dim dialogs As New Answers(OnAbout(Sub(about)
+                                                                    version = about.txtVersion.Text
+                                                                    serial = about.txtSerial.Text
+                                                                    factory = about.btnSerial.Visible
+                                                                    about.btnClose.PerformClick()
+                                                                End Sub))
+                             form.btnAbout.PerformClick()
+                             dialogs.Done()
+                             Assert.Equal("2.03.00", version)
+                             Assert.Equal("0001", serial)
+                             Assert.False(factory)
+                         End Sub)
     End Sub
 
     <Fact>
     Public Sub WriteSerialInFactoryModeLeavesItOnTheModule()
-        Using device As New ModuleStandIn()
-            IO.File.WriteAllText(FactorySwitch, "")
-            Try
-                Gui.Run(Sub(form)
-                            Connect(form)
-                            Dim dialogs As New Answers(OnAbout(Sub(about)
-                                                                   about.txtSerial.Text = "AB12"
-                                                                   about.btnSerial.PerformClick()
-                                                                   about.btnClose.PerformClick()
-                                                               End Sub), "Yes", "OK")
-                            form.btnAbout.PerformClick()
-                            dialogs.Done()
-                            Assert.Equal("Write serial successfully", dialogs.Messages.Last)
-                            Assert.Equal(clsFunc.StrToHex("AB12", 4), Registers(form, "00080004"))
-                        End Sub)
-            Finally
-                IO.File.Delete(FactorySwitch)
-            End Try
-        End Using
+        IO.File.WriteAllText(FactorySwitch, "")
+        Try
+            Gui.RunConnected(Sub(form)
+                                 Dim dialogs As New Answers(OnAbout(Sub(about)
+                                                                        about.txtSerial.Text = "AB12"
+                                                                        about.btnSerial.PerformClick()
+                                                                        about.btnClose.PerformClick()
+                                                                    End Sub), "Yes", "OK")
+                                 form.btnAbout.PerformClick()
+                                 dialogs.Done()
+                                 Assert.Equal("Write serial successfully", dialogs.Messages.Last)
+                                 Assert.Equal(clsFunc.StrToHex("AB12", 4), Registers(form, "00080004"))
+                             End Sub)
+        Finally
+            IO.File.Delete(FactorySwitch)
+        End Try
     End Sub
 End Class

@@ -13,18 +13,15 @@ Public Class mainFormTests
 
     <Fact>
     Public Sub ConnectAtTheModuleAddressReadsTheSettings()
-        Using device As New ModuleStandIn()
-            Gui.Run(Sub(form)
-                        Connect(form)
-                        Assert.True(form.serPort.IsOpen)
-                        Assert.True(form.panel1.Enabled)
-                        Assert.Equal("Disconnect", form.btnConnect.Text)
-                        Assert.Equal("1", form.txtMultiply.Text)
-                        Assert.Equal("0", form.txtPreset.Text)
-                        Assert.Equal("Value = 100%", form.lblIntenValue.Text)
-                        Assert.True(form.rdoUp.Checked)
-                    End Sub)
-        End Using
+        Gui.RunConnected(Sub(form)
+                             Assert.True(form.serPort.IsOpen)
+                             Assert.True(form.panel1.Enabled)
+                             Assert.Equal("Disconnect", form.btnConnect.Text)
+                             Assert.Equal("1", form.txtMultiply.Text)
+                             Assert.Equal("0", form.txtPreset.Text)
+                             Assert.Equal("Value = 100%", form.lblIntenValue.Text)
+                             Assert.True(form.rdoUp.Checked)
+                         End Sub)
     End Sub
 
     <Fact>
@@ -49,89 +46,74 @@ Public Class mainFormTests
 
     <Fact>
     Public Sub ReadShowsRegistersChangedOnTheModule()
-        Using device As New ModuleStandIn()
-            Gui.Run(Sub(form)
-                        Connect(form)
-                        form.SendCommandREG("W", "0320000440200000", 1)
-                        form.SendCommandREG("W", "0000000402020000", 1)
-                        form.btnRead.PerformClick()
-                        Assert.Equal("2.5", form.txtMultiply.Text)
-                        Assert.False(form.grpCountDir.Visible)
-                    End Sub)
-        End Using
+        Gui.RunConnected(Sub(form)
+                             form.SendCommandREG("W", "0320000440200000", 1)
+                             form.SendCommandREG("W", "0000000402020000", 1)
+                             form.btnRead.PerformClick()
+                             Assert.Equal("2.5", form.txtMultiply.Text)
+                             Assert.False(form.grpCountDir.Visible)
+                         End Sub)
     End Sub
 
     <Fact>
     Public Sub WriteLeavesTheSettingsOnTheModule()
-        Using device As New ModuleStandIn()
-            Gui.Run(Sub(form)
-                        Connect(form)
-                        form.trbIntensity.Value = 6
-                        form.rdoDown.Checked = True
-                        form.numPoint.Value = 2
-                        form.txtMultiply.Text = "2.5"
-                        form.txtPreset.Text = "10"
-                        Dim dialogs As New Answers("Yes", "OK")
-                        form.btnWrite.PerformClick()
-                        dialogs.Done()
-                        Assert.Equal("Write register OK", dialogs.Messages.Last)
-                        Assert.Equal("06", Registers(form, "00040001"))
-                        Assert.Equal("00", Registers(form, "002A0001"))
-                        Assert.Equal("02000000" & clsFunc.SngToHex(2.5) & clsFunc.SngToHex(10), Registers(form, "031C000C"))
-                    End Sub)
-        End Using
+        Gui.RunConnected(Sub(form)
+                             form.trbIntensity.Value = 6
+                             form.rdoDown.Checked = True
+                             form.numPoint.Value = 2
+                             form.txtMultiply.Text = "2.5"
+                             form.txtPreset.Text = "10"
+                             Dim dialogs As New Answers("Yes", "OK")
+                             form.btnWrite.PerformClick()
+                             dialogs.Done()
+                             Assert.Equal("Write register OK", dialogs.Messages.Last)
+                             Assert.Equal("06", Registers(form, "00040001"))
+                             Assert.Equal("00", Registers(form, "002A0001"))
+                             Assert.Equal("02000000" & clsFunc.SngToHex(2.5) & clsFunc.SngToHex(10), Registers(form, "031C000C"))
+                         End Sub)
     End Sub
 
     <Fact>
     Public Sub WriteOfANonNumericMultiplyWritesNoCounterSettings()
-        Using device As New ModuleStandIn()
-            Gui.Run(Sub(form)
-                        Connect(form)
-                        form.numPoint.Value = 2
-                        form.txtMultiply.Text = "two"
-                        Dim dialogs As New Answers("Yes", "OK")
-                        form.btnWrite.PerformClick()
-                        dialogs.Done()
-                        Assert.Equal("Please make sure you write number in the block of Multiply or Preset", dialogs.Messages.Last)
-                        Assert.Equal("00000000" & clsFunc.SngToHex(1) & "00000000", Registers(form, "031C000C"))
-                    End Sub)
-        End Using
+        Gui.RunConnected(Sub(form)
+                             form.numPoint.Value = 2
+                             form.txtMultiply.Text = "two"
+                             Dim dialogs As New Answers("Yes", "OK")
+                             form.btnWrite.PerformClick()
+                             dialogs.Done()
+                             Assert.Equal("Please make sure you write number in the block of Multiply or Preset", dialogs.Messages.Last)
+                             Assert.Equal("00000000" & clsFunc.SngToHex(1) & "00000000", Registers(form, "031C000C"))
+                         End Sub)
     End Sub
 
     <Fact>
     Public Sub MovingTheIntensitySliderWritesIt()
-        Using device As New ModuleStandIn()
-            Gui.Run(Sub(form)
-                        Connect(form)
-                        form.trbIntensity.Value = 6
-                        GetType(TrackBar).GetMethod("OnScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.trbIntensity, {EventArgs.Empty})
-                        Assert.Equal("Value = 40%", form.lblIntenValue.Text)
-                        Assert.Equal("06", Registers(form, "00040001"))
-                    End Sub)
-        End Using
+        Gui.RunConnected(Sub(form)
+                             form.trbIntensity.Value = 6
+                             GetType(TrackBar).GetMethod("OnScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.trbIntensity, {EventArgs.Empty})
+                             Assert.Equal("Value = 40%", form.lblIntenValue.Text)
+                             Assert.Equal("06", Registers(form, "00040001"))
+                         End Sub)
     End Sub
 
     <Fact>
     Public Sub RefreshAndAutoReadingShowTheCounter()
-        Using device As New ModuleStandIn()
-            Gui.Run(Sub(form)
-                        Connect(form)
-                        form.numPoint.Value = 2
-                        form.btnRefresh.PerformClick()
-                        Assert.Equal("1.00", form.txtMonitor.Text)
-                        form.chkAuto.Checked = True
-                        form.btnRefresh.PerformClick()
-                        Assert.Equal("Stop", form.btnRefresh.Text)
-                        Pump(1300)
-                        Assert.InRange(CSng(form.txtMonitor.Text), 4, 6)
-                        form.btnRefresh.PerformClick()
-                        Dim stopped As String = form.txtMonitor.Text
-                        Pump(700)
-                        Assert.Equal(stopped, form.txtMonitor.Text)
-                        Assert.Equal("Refresh", form.btnRefresh.Text)
-                        Assert.True(form.grpSetting.Enabled)
-                    End Sub)
-        End Using
+        Gui.RunConnected(Sub(form)
+                             form.numPoint.Value = 2
+                             form.btnRefresh.PerformClick()
+                             Assert.Equal("1.00", form.txtMonitor.Text)
+                             form.chkAuto.Checked = True
+                             form.btnRefresh.PerformClick()
+                             Assert.Equal("Stop", form.btnRefresh.Text)
+                             Pump(1300)
+                             Assert.InRange(CSng(form.txtMonitor.Text), 4, 6)
+                             form.btnRefresh.PerformClick()
+                             Dim stopped As String = form.txtMonitor.Text
+                             Pump(700)
+                             Assert.Equal(stopped, form.txtMonitor.Text)
+                             Assert.Equal("Refresh", form.btnRefresh.Text)
+                             Assert.True(form.grpSetting.Enabled)
+                         End Sub)
     End Sub
 
     <Fact>
@@ -156,15 +138,12 @@ Public Class mainFormTests
 
     <Fact>
     Public Sub DisconnectClosesThePort()
-        Using device As New ModuleStandIn()
-            Gui.Run(Sub(form)
-                        Connect(form)
-                        form.btnConnect.PerformClick()
-                        Assert.False(form.serPort.IsOpen)
-                        Assert.False(form.panel1.Enabled)
-                        Assert.True(form.numAddress.Enabled)
-                        Assert.Equal("Connect", form.btnConnect.Text)
-                    End Sub)
-        End Using
+        Gui.RunConnected(Sub(form)
+                             form.btnConnect.PerformClick()
+                             Assert.False(form.serPort.IsOpen)
+                             Assert.False(form.panel1.Enabled)
+                             Assert.True(form.numAddress.Enabled)
+                             Assert.Equal("Connect", form.btnConnect.Text)
+                         End Sub)
     End Sub
 End Class
