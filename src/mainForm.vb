@@ -726,6 +726,7 @@ Public Class mainForm
 
         Dim frm As New aboutForm
         frm.ShowDialog()
+        frm.Dispose()
 
     End Sub
 

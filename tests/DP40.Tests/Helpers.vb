@@ -96,15 +96,9 @@ Friend Class Answers
         button.PerformClick()
     End Sub
 
-    ''' <summary>
-    ''' Stops answering and disposes the dialogs, which the program leaves to the finalizer: under
-    ''' Mono that finalizer reaches the dialog's owner, closed by then, and fails.
-    ''' </summary>
+    ''' <summary>Stops answering.</summary>
     Public Sub Done()
         tmrAnswer.Stop()
-        For Each dialog As Form In answered
-            dialog.Dispose()
-        Next
     End Sub
 End Class
 

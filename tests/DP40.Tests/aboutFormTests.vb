@@ -15,13 +15,23 @@ Public Class aboutFormTests
                                                                     version = about.txtVersion.Text
                                                                     serial = about.txtSerial.Text
                                                                     factory = about.btnSerial.Visible
+                                                                    about.btnHelp.PerformClick()
                                                                     about.btnClose.PerformClick()
-                                                                End Sub))
+                                                                End Sub), "OK")
                              form.btnAbout.PerformClick()
                              dialogs.Done()
                              Assert.Equal("2.03.00", version)
                              Assert.Equal("0001", serial)
                              Assert.False(factory)
+                             ' The closed dialog and its message box, left to the finalizer, must not end the program.
+                             dialogs = Nothing
+                             For i As Integer = 1 To 3
+                                 GC.Collect()
+                                 GC.WaitForPendingFinalizers()
+                             Next
+                             form.txtMultiply.Text = ""
+                             form.btnRead.PerformClick()
+                             Assert.Equal("1", form.txtMultiply.Text)
                          End Sub)
     End Sub
 
