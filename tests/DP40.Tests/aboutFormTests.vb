@@ -23,7 +23,7 @@ Public Class aboutFormTests
                              Assert.Equal("2.03.00", version)
                              Assert.Equal("0001", serial)
                              Assert.False(factory)
-                             ' The closed dialog and its message box, left to the finalizer, must not end the program.
+                             ' Once the dialog and its Help message box are closed, collecting them must not end the program.
                              dialogs = Nothing
                              For i As Integer = 1 To 3
                                  GC.Collect()
