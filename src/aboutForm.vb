@@ -52,6 +52,7 @@ Public Class aboutForm
     End Sub
 
     Private Sub btnSerial_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSerial.Click
+        If mainForm.busyFlag Then Exit Sub
         Dim strData As String
         Dim strOut As String
         If MsgBox("Do you want to write serial number?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub

@@ -10,6 +10,11 @@ Public Class mainForm
     ''' it is True or a carriage return arrives.
     ''' </summary>
     Public timeOutFlag As Boolean = False
+    ''' <summary>
+    ''' True while SendCommandREG or SendCommand waits for a reply. Clicks and ticks that would send
+    ''' a command of their own inside that wait do nothing while it is set.
+    ''' </summary>
+    Public busyFlag As Boolean = False
     Dim Intensity As Byte = 0
     Dim CountDir As Byte = 0
     ''' <summary>
@@ -23,6 +28,8 @@ Public Class mainForm
         cbxComPort.Items.Clear()
         Dim rk As RegistryKey = Registry.LocalMachine.OpenSubKey( _
         "HARDWARE\\DEVICEMAP\\SERIALCOMM")
+        ' The key is absent on a machine with no serial ports: the list stays empty.
+        If rk Is Nothing Then Exit Sub
         Dim x As String() = rk.GetValueNames()
         For Each c In x
             ' Entries whose value name contains "\Device" are listed by their data with "COM"
@@ -99,6 +106,7 @@ Public Class mainForm
 
 
             Try
+                busyFlag = True
                 ' Drops stale bytes so a late reply to an earlier command is not taken as this
                 ' reply.
                 strIn = serPort.ReadExisting()       'Clear input buffer
@@ -146,7 +154,8 @@ Public Class mainForm
                     End If
                     ' Timer1_Tick can only run during DoEvents, since both share this thread.
                     ' Without it, timeOutFlag never turns True on a silent device. Other UI
-                    ' events, such as clicks or tmrAuto ticks, can also run here mid-command.
+                    ' events, such as clicks or tmrAuto ticks, can also run here mid-command:
+                    ' those that send commands see busyFlag and do nothing.
                     Application.DoEvents()          'Let other event go
                 Loop
 
@@ -198,6 +207,8 @@ Public Class mainForm
                 Return ""
             Catch e As Exception
                 Return ""
+            Finally
+                busyFlag = False
             End Try
 
 
@@ -225,6 +236,7 @@ Public Class mainForm
         If serPort.IsOpen Then  'If port open 
 
             Try
+                busyFlag = True
                 strIn = serPort.ReadExisting()       'Clear input buffer
                 serPort.Write(strOut & CRCheck)          'Send string out
                 If strOut.Length > 100 Then
@@ -282,6 +294,8 @@ Public Class mainForm
                 Return ""
             Catch e As Exception
                 Return ""
+            Finally
+                busyFlag = False
             End Try
         Else
             MsgBox("Device port not open")
@@ -351,6 +365,7 @@ Public Class mainForm
     End Sub
 
     Private Sub btnConnect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConnect.Click
+        If busyFlag Then Exit Sub
 
         Dim confirm As MsgBoxResult
         If btnConnect.Text.Contains("Connect") Then
@@ -613,6 +628,7 @@ Public Class mainForm
     End Sub
 
     Private Sub btnRead_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRead.Click
+        If busyFlag Then Exit Sub
 
         Me.Cursor = Cursors.WaitCursor
         Read()
@@ -620,6 +636,7 @@ Public Class mainForm
     End Sub
 
     Private Sub btnWrite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWrite.Click
+        If busyFlag Then Exit Sub
 
         If MsgBox("Do you want to write this setting to the module?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then
             Exit Sub
@@ -641,6 +658,7 @@ Public Class mainForm
     End Sub
 
     Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
+        If busyFlag Then Exit Sub
 
         ' With Auto checked, the button toggles 500 ms polling and locks the settings. In every
         ' case, one read follows immediately.
@@ -692,6 +710,7 @@ Public Class mainForm
     End Sub
 
     Private Sub tmrAuto_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrAuto.Tick
+        If busyFlag Then Exit Sub
 
         Dim counterFactor() As String = {"F0", "F1", "F2", "F3"}
         Dim count As Single = 0
@@ -723,6 +742,7 @@ Public Class mainForm
     End Sub
 
     Private Sub btnAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAbout.Click
+        If busyFlag Then Exit Sub
 
         Dim frm As New aboutForm
         frm.ShowDialog()
@@ -753,9 +773,12 @@ Public Class mainForm
     End Function
 
     Private Sub trbIntensity_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles trbIntensity.Scroll
+        If busyFlag Then Exit Sub
         Dim t As Byte = CType(sender, TrackBar).Value
         Me.Cursor = Cursors.WaitCursor
         UpdateIntenseRegister(t)
+        ' A move made while that write waited sent nothing, so the newest value is written now.
+        If t <> CType(sender, TrackBar).Value Then trbIntensity_Scroll(sender, e)
 
         Me.Cursor = Cursors.Default
     End Sub

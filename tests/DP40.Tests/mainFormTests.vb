@@ -9,6 +9,13 @@ Public Class mainFormTests
                     Assert.Equal("57600", form.cbxBaud.Text)
                     Assert.Equal(1D, form.numAddress.Value)
                 End Sub)
+        ' A machine with no serial ports has no SERIALCOMM key: the program still starts there.
+        Dim info As New ProcessStartInfo("mono", "DP40.exe") With {.UseShellExecute = False}
+        info.EnvironmentVariables("MONO_REGISTRY_PATH") = IO.Directory.CreateDirectory("noports").FullName
+        Using program As Process = Process.Start(info)
+            Assert.False(program.WaitForExit(5000))
+            program.Kill()
+        End Using
     End Sub
 
     <Fact>
@@ -89,10 +96,18 @@ Public Class mainFormTests
     <Fact>
     Public Sub MovingTheIntensitySliderWritesIt()
         Gui.RunConnected(Sub(form)
-                             form.trbIntensity.Value = 6
-                             GetType(TrackBar).GetMethod("OnScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.trbIntensity, {EventArgs.Empty})
+                             Dim moveTo = Sub(level As Integer)
+                                              form.trbIntensity.Value = level
+                                              GetType(TrackBar).GetMethod("OnScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.trbIntensity, {EventArgs.Empty})
+                                          End Sub
+                             moveTo(6)
                              Assert.Equal("Value = 40%", form.lblIntenValue.Text)
                              Assert.Equal("06", Registers(form, "00040001"))
+                             ' Moved on while the write of 15 waits for its reply, the slider writes where it stopped.
+                             form.BeginInvoke(New Action(Sub() moveTo(3)))
+                             moveTo(15)
+                             Assert.Equal("Value = 20%", form.lblIntenValue.Text)
+                             Assert.Equal("03", Registers(form, "00040001"))
                          End Sub)
     End Sub
 
@@ -100,7 +115,12 @@ Public Class mainFormTests
     Public Sub RefreshAndAutoReadingShowTheCounter()
         Gui.RunConnected(Sub(form)
                              form.numPoint.Value = 2
+                             ' Read, pressed while Refresh waits for its reply, sends nothing then.
+                             Dim dialogs As New Answers()
+                             form.BeginInvoke(New Action(Sub() form.btnRead.PerformClick()))
                              form.btnRefresh.PerformClick()
+                             dialogs.Done()
+                             Assert.Empty(dialogs.Messages)
                              Assert.Equal("1.00", form.txtMonitor.Text)
                              form.chkAuto.Checked = True
                              form.btnRefresh.PerformClick()
