@@ -1,9 +1,9 @@
 Public Class aboutForm
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
         Try
-            Dim xx As Process = New Process
-            xx.StartInfo.FileName = My.Application.Info.DirectoryPath & "\" & "Help" & "\" & "DP40 Utility.pdf"
-            xx.Start()
+            Dim helpProcess As Process = New Process
+            helpProcess.StartInfo.FileName = My.Application.Info.DirectoryPath & "\" & "Help" & "\" & "DP40 Utility.pdf"
+            helpProcess.Start()
         Catch ex As Exception
             MessageBox.Show("Can't open Help File.", " - Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
