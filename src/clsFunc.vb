@@ -12,8 +12,7 @@ Public Class clsFunc
             sum += System.Convert.ToInt32(strInput.Substring((intCount - 1) * 2, 2), 16)
         Next
         Dim strCheckSum As String = Convert.ToString(((Not sum) + 1) Or &H100, 2)
-        Dim strCheckSumNew As String = Convert.ToString(Hex(Convert.ToByte(strCheckSum.Substring(strCheckSum.Length - 8), 2))).PadLeft(2, "0")
-        Return strCheckSumNew
+        Return Hex(Convert.ToByte(strCheckSum.Substring(strCheckSum.Length - 8), 2)).PadLeft(2, "0")
 
 
     End Function
@@ -97,8 +96,8 @@ Public Class clsFunc
         Return Convert.ToString(bytVal, 16).ToUpper.PadLeft(2, "0"c)
     End Function
 
-    Public Shared Function UShotToHex(ushotVal As UInt16) As String
-        Return Convert.ToString(ushotVal, 16).ToUpper.PadLeft(4, "0"c)
+    Public Shared Function UShortToHex(ushortVal As UInt16) As String
+        Return Convert.ToString(ushortVal, 16).ToUpper.PadLeft(4, "0"c)
     End Function
     ''' <summary>
     ''' Writes the most significant byte first, the inverse of HexToSng, so 1.0 gives "3F800000".
