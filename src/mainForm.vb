@@ -65,21 +65,21 @@ Public Class mainForm
                 If strType = "R" Then
                     ' Hex(1) is "1", so padding gives "01". A station above 255 would give more
                     ' than two digits.
-                    strOut = "#" & Hex(intStation).ToString.PadLeft(2, "0") & "RREG" & strOut
+                    strOut = "#" & Hex(intStation).PadLeft(2, "0") & "RREG" & strOut
 
                 ElseIf strType = "W" Then
                     ' The checksum covers only the payload, not the "#", station or command text.
-                    strOut = "#" & Hex(intStation).ToString.PadLeft(2, "0") & "WREG" & strOut & _
+                    strOut = "#" & Hex(intStation).PadLeft(2, "0") & "WREG" & strOut & _
                     clsFunc.CheckSum(strOut)
 
                 ElseIf strOut.Substring(0, 1) = "W" Then
                     ' A raw "W..." command: its first four characters are left out of the
                     ' checksum.
-                    strOut = "#" & Hex(intStation).ToString.PadLeft(2, "0") & strOut & _
+                    strOut = "#" & Hex(intStation).PadLeft(2, "0") & strOut & _
                     clsFunc.CheckSum(strOut.Substring(4))
 
                 Else
-                    strOut = "#" & Hex(intStation).ToString.PadLeft(2, "0") & strOut
+                    strOut = "#" & Hex(intStation).PadLeft(2, "0") & strOut
 
                 End If
 
@@ -87,18 +87,18 @@ Public Class mainForm
                 'No station
 
                 If strType = "R" Then
-                    strOut = "#" & Hex(255).ToString.PadLeft(2, "0") & "RREG" & strOut
+                    strOut = "#" & Hex(255).PadLeft(2, "0") & "RREG" & strOut
 
                 ElseIf strType = "W" Then
-                    strOut = "#" & Hex(255).ToString.PadLeft(2, "0") & "WREG" & strOut & _
+                    strOut = "#" & Hex(255).PadLeft(2, "0") & "WREG" & strOut & _
                     clsFunc.CheckSum(strOut)
 
                 ElseIf strOut.Substring(0, 1) = "W" Then
-                    strOut = "#" & Hex(255).ToString.PadLeft(2, "0") & strOut & _
+                    strOut = "#" & Hex(255).PadLeft(2, "0") & strOut & _
                     clsFunc.CheckSum(strOut.Substring(4))
 
                 Else
-                    strOut = "#" & Hex(255).ToString.PadLeft(2, "0") & strOut
+                    strOut = "#" & Hex(255).PadLeft(2, "0") & strOut
 
                 End If
 
@@ -492,7 +492,7 @@ Public Class mainForm
             grpCountDir.Visible = True
         End If
 
-        If v = 0 Then
+        If v = COUNT_DIR.__DOWN Then
             rdoDown.Checked = True
         Else
             rdoUp.Checked = True
